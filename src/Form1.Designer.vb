@@ -127,7 +127,7 @@ Partial Class Form1
         '
         'Timer1
         '
-        Me.Timer1.Interval = 10
+        Me.Timer1.Interval = 25
         '
         'lbl_tb1
         '

@@ -18,7 +18,8 @@ Public Class Form1
             SerialPort1.Open()
             Label1.Text = "Conectado"
             Button1.Enabled = False
-            ' Sending starts only once the port is open; ticks come every 10 ms.
+            ' Sending starts only once the port is open; ticks come every 25 ms, the time that the two
+            ' longest frames, 22 bytes, take at 9600 baud.
             Timer1.Enabled = True
 
         Catch ex As Exception
@@ -100,6 +101,8 @@ Public Class Form1
             SerialPort1.Write(bytes, 0, Len(hexValue) + 7)
         Catch ex As Exception
 
+            ' Sending stops, or every tick would open one more box; Desconectar and Conectar start it again.
+            Timer1.Enabled = False
             MsgBox(ex.ToString)
 
         End Try
@@ -133,6 +136,7 @@ Public Class Form1
 
         Catch ex As Exception
 
+            Timer1.Enabled = False
             MsgBox(ex.ToString)
 
         End Try

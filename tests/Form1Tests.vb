@@ -93,13 +93,43 @@ Public Class Form1Tests
     <Fact>
     Public Sub SendingWritesBothBarsFramesEachTick()
         form.TrackBar2.Value = 0
+        Dim watch As Stopwatch = Stopwatch.StartNew()
         Dim received As Byte() = ConnectAndReceive()
         Dim tick As Byte() = Frames(New Byte() {9, 0, &H80, 9, 1, 5, &H20, &H31, &H30, &H30, 0},
                                     New Byte() {7, 0, &H80, 9, 0, 3, &H20, &H30, 0})
         Assert.True(received.Length >= 2 * tick.Length, "less than two ticks sent")
+        ' 9600 baud with a start and a stop bit carry 960 bytes a second.
+        Assert.True(received.Length <= 960 * watch.Elapsed.TotalSeconds + tick.Length, "more sent than 9600 baud carry")
         Assert.Equal(Frames(tick, tick), received.Take(2 * tick.Length))
         Assert.Equal("0", form.lbl_tb1.Text)
         Assert.Equal("-100", form.lbl_tb2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SendingStopsAfterOneTicksErrorsWhenTheLinkFails()
+        File.Delete("/dev/ttyUSB8")
+        Dim link As Process = Process.Start("socat", "-u PTY,link=/dev/ttyUSB8,raw,echo=0 OPEN:/dev/null")
+        Do Until File.Exists("/dev/ttyUSB8")
+            Thread.Sleep(50)
+        Loop
+        form.ComboBox1.SelectedIndex = form.ComboBox1.Items.Add("/dev/ttyUSB8")
+        form.Button1.PerformClick()
+        Pump(100)
+        link.Kill()
+        ' Closes each error box as it opens and counts them; one tick's two writes open two at most.
+        ' Past two it stops the form's timer itself, so that the test ends where boxes keep opening.
+        Dim boxes As New HashSet(Of Form)
+        Dim closer As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+        AddHandler closer.Tick, Sub()
+                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form AndAlso boxes.Add(f)).ToList()
+                                        box.BeginInvoke(New MethodInvoker(AddressOf box.Close))
+                                    Next
+                                    If boxes.Count > 2 Then form.Timer1.Enabled = False
+                                End Sub
+        Pump(1500)
+        closer.Dispose()
+        Assert.InRange(boxes.Count, 1, 2)
+        Assert.False(form.Timer1.Enabled)
     End Sub
 
     <Fact>
