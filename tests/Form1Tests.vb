@@ -3,12 +3,19 @@
 Public Class PortFixture
     Implements IDisposable
 
-    Public ReadOnly PortName As String = "/dev/ttyUSB7"
+    Public ReadOnly PortName As String
     Public ReadOnly Received As String = Path.GetTempFileName()
     Private ReadOnly socat As Process
 
     Public Sub New()
-        socat = Process.Start("socat", "-u PTY,link=" & PortName & ",raw,echo=0 OPEN:" & Received & ",append")
+        Me.New("/dev/ttyUSB7")
+    End Sub
+
+    Friend Sub New(portName As String)
+        Me.PortName = portName
+        ' A link that a killed socat left behind may point at another pseudo-terminal.
+        File.Delete(portName)
+        socat = Process.Start("socat", "-u PTY,link=" & portName & ",raw,echo=0 OPEN:" & Received & ",append")
         Do Until File.Exists(PortName)
             Thread.Sleep(50)
         Loop
@@ -107,15 +114,11 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SendingStopsAfterOneTicksErrorsWhenTheLinkFails()
-        File.Delete("/dev/ttyUSB8")
-        Dim link As Process = Process.Start("socat", "-u PTY,link=/dev/ttyUSB8,raw,echo=0 OPEN:/dev/null")
-        Do Until File.Exists("/dev/ttyUSB8")
-            Thread.Sleep(50)
-        Loop
-        form.ComboBox1.SelectedIndex = form.ComboBox1.Items.Add("/dev/ttyUSB8")
+        Dim link As New PortFixture("/dev/ttyUSB8")
+        form.ComboBox1.SelectedIndex = form.ComboBox1.Items.Add(link.PortName)
         form.Button1.PerformClick()
         Pump(100)
-        link.Kill()
+        link.Dispose()
         ' Closes each error box as it opens and counts them; one tick's two writes open two at most.
         ' Past two it stops the form's timer itself, so that the test ends where boxes keep opening.
         Dim boxes As New HashSet(Of Form)
