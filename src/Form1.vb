@@ -71,11 +71,11 @@ Public Class Form1
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
 
         Dim bytes(64) As Byte
-        Dim hexValue As String
+        Dim positionText As String
 
         ' Str adds a leading space for non-negative values, so 0..200 gives 2 to 4 characters; 100
         ' becomes " 100", and the space is sent too.
-        hexValue = Str(TrackBar1.Value)
+        positionText = Str(TrackBar1.Value)
         ' Shown as an offset from the centre 100, from -100 to 100.
         lbl_tb1.Text = TrackBar1.Value - 100
         lbl_tb2.Text = TrackBar2.Value - 100
@@ -83,22 +83,22 @@ Public Class Form1
 
         Try
             'mensaje para cadera y hombro lateral
-            bytes(0) = Len(hexValue) + 5
+            bytes(0) = Len(positionText) + 5
             bytes(1) = 0
             bytes(2) = &H80
             bytes(3) = 9  'Comando de puerto serie
             bytes(4) = 1  'Orden cerrar servo para CADERA y lateral
             ' Payload length counts the characters plus the closing zero; for " 100" it is 5 and
             ' bytes(0) is 9.
-            bytes(5) = Len(hexValue) + 1
+            bytes(5) = Len(positionText) + 1
             'ponemos la posicion
-            For i As Integer = 1 To Len(hexValue)
-                bytes(i + 5) = Asc(Mid(hexValue, i, 1))
+            For i As Integer = 1 To Len(positionText)
+                bytes(i + 5) = Asc(Mid(positionText, i, 1))
             Next
             ' Six header bytes, the characters and this zero, so 11 bytes are written for " 100".
-            bytes(Len(hexValue) + 6) = 0
+            bytes(Len(positionText) + 6) = 0
             'escribimos el comando en el puerto serie
-            SerialPort1.Write(bytes, 0, Len(hexValue) + 7)
+            SerialPort1.Write(bytes, 0, Len(positionText) + 7)
         Catch ex As Exception
 
             ' Sending stops, or every tick would open one more box; Desconectar and Conectar start it again.
@@ -117,22 +117,22 @@ Public Class Form1
         End If
 
         Dim bytes2(64) As Byte
-        hexValue = Str(TrackBar2.Value)
+        positionText = Str(TrackBar2.Value)
         Try
             'mensaje para hombro frontal
-            bytes2(0) = Len(hexValue) + 5
+            bytes2(0) = Len(positionText) + 5
             bytes2(1) = 0
             bytes2(2) = &H80
             bytes2(3) = 9  'Comando de puerto serie
             bytes2(4) = 0  'Orden cerrar servo para hombro frontal
-            bytes2(5) = Len(hexValue) + 1
+            bytes2(5) = Len(positionText) + 1
             'ponemos la posicion
-            For i As Integer = 1 To Len(hexValue)
-                bytes2(i + 5) = Asc(Mid(hexValue, i, 1))
+            For i As Integer = 1 To Len(positionText)
+                bytes2(i + 5) = Asc(Mid(positionText, i, 1))
             Next
-            bytes2(Len(hexValue) + 6) = 0
+            bytes2(Len(positionText) + 6) = 0
             'escribimos el comando en el puerto serie
-            SerialPort1.Write(bytes2, 0, Len(hexValue) + 7)
+            SerialPort1.Write(bytes2, 0, Len(positionText) + 7)
 
         Catch ex As Exception
 
