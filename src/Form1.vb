@@ -50,7 +50,6 @@ Public Class Form1
 
     Private Sub Button8_Click(sender As System.Object, e As System.EventArgs) Handles Button8.Click
 
-        Dim Bytes(64) As Byte
         ' 100 is the centre of the 0..200 range.
         TrackBar1.Value = 100 ' el cero es para giro cadera
         TrackBar2.Value = 100 ' el cero es para giro hombro frontal
